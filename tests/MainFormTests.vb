@@ -1,5 +1,3 @@
-Imports BitMapConvert
-
 ' Drives a real MainForm as the program builds it; needs an X display (xvfb-run).
 Public Class MainFormTests
     Private Const Format As String = "MbeClipboard-v1.0"
