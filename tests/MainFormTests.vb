@@ -27,12 +27,15 @@ Public Class MainFormTests
         Return path
     End Function
 
-    ' Row 0: x 10-12; row 2: x 3, and x 17-19 reaching the right edge.
-    Private Shared Function OpenRuns(ByVal f As MainForm) As String
-        Ctl(f, "FNBox").Text = SaveImage(20, 3, 10, 0, 11, 0, 12, 0, 3, 2, 17, 2, 18, 2, 19, 2)
+    Private Shared Sub OpenImage(ByVal f As MainForm, ByVal path As String)
+        Ctl(f, "FNBox").Text = path
         Ctl(f, "OpenButton").PerformClick()
-        Return Ctl(f, "FNBox").Text
-    End Function
+    End Sub
+
+    ' Row 0: x 10-12; row 2: x 3, and x 17-19 reaching the right edge.
+    Private Shared Sub OpenRuns(ByVal f As MainForm)
+        OpenImage(f, SaveImage(20, 3, 10, 0, 11, 0, 12, 0, 3, 2, 17, 2, 18, 2, 19, 2))
+    End Sub
 
     Private Shared Function Lines() As String()
         Return Array.FindAll(CStr(Clipboard.GetData(Format)).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries), Function(s) s.StartsWith("+MBE_LINE"))
@@ -115,8 +118,7 @@ Public Class MainFormTests
     Public Sub NoDarkPixelsLeavesClipboardUntouched()
         Dim f As MainForm = NewForm()
         Clipboard.SetData(Format, "before")
-        Ctl(f, "FNBox").Text = SaveImage(10, 10)
-        Ctl(f, "OpenButton").PerformClick()
+        OpenImage(f, SaveImage(10, 10))
         Ctl(f, "CopyButton").PerformClick()
         Assert.Equal("before", Clipboard.GetData(Format))
         f.Dispose()
