@@ -14,7 +14,7 @@ Public Class MainFormTests
 
     ' A white image with the given dark pixels (x, y pairs), saved to a temporary PNG file.
     Private Shared Function SaveImage(ByVal w As Integer, ByVal h As Integer, ByVal ParamArray dark As Integer()) As String
-        Dim path As String = IO.Path.GetTempFileName() & ".png"
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName() & ".png")
         Using bmp As New Bitmap(w, h)
             Using g As Graphics = Graphics.FromImage(bmp)
                 g.Clear(Color.White)
