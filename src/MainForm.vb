@@ -107,8 +107,8 @@ Public Class MainForm
 
             Next x
             If LFlag = True Then
-                ' A run that reaches the right edge is closed at the image width.
-                I.XPOS1 = rec.Width : I.YPOS1 = y : L.Add(I) : LineCount += 1
+                ' A run that reaches the right edge ends on the last pixel.
+                I.XPOS1 = rec.Width - 1 : I.YPOS1 = y : L.Add(I) : LineCount += 1 : LineMax = rec.Width - 1
             End If
         Next y
 
@@ -132,7 +132,7 @@ Public Class MainForm
         ' width 0.254 gives 0.2286 per pixel, and pixel 10 becomes 10 * 0.2286 * 10000 = 22860 in
         ' output units.
         Dim UnitMul As Single = CSng(LW.Text) * 0.9
-        Dim MBEH As Single = UnitMul * (LineCount - 1)
+        Dim MBEH As Single = UnitMul * (rec.Height - 1) * 10000
 
         Dim SW As New StringWriter
         SW.Write("+MBE_DATA_V.1.0") : SW.WriteLine()
@@ -141,7 +141,7 @@ Public Class MainForm
             SW.Write("+MBE_LINE,LAYER:") : SW.Write(LayerName.Text)
             SW.Write(",XPOS0:")
             If RevCheck.Checked Then
-                ' Reverse mirrors X around LineMax, the rightmost run end seen inside a row.
+                ' Reverse mirrors X around LineMax, the rightmost run end.
                 SW.Write(CStr(CInt((LineMax - L.Item(idx).XPOS0) * UnitMul * 10000)))
             Else
                 SW.Write(CStr(CInt(L.Item(idx).XPOS0 * UnitMul * 10000)))

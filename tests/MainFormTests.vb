@@ -83,9 +83,9 @@ Public Class MainFormTests
         Ctl(f, "LayerName").SelectedIndex = 7
         Ctl(f, "CopyButton").PerformClick()
         Assert.Equal({
-            "+MBE_LINE,LAYER:SOL,XPOS0:22860,YPOS0:0,XPOS1:27433,YPOS1:0,WIDTH:2540,STYLE:S,-MBE_LINE",
-            "+MBE_LINE,LAYER:SOL,XPOS0:6858,YPOS0:-4572,XPOS1:6859,YPOS1:-4572,WIDTH:2540,STYLE:S,-MBE_LINE",
-            "+MBE_LINE,LAYER:SOL,XPOS0:38862,YPOS0:-4572,XPOS1:45721,YPOS1:-4572,WIDTH:2540,STYLE:S,-MBE_LINE"}, Lines())
+            "+MBE_LINE,LAYER:SOL,XPOS0:22860,YPOS0:4572,XPOS1:27433,YPOS1:4572,WIDTH:2540,STYLE:S,-MBE_LINE",
+            "+MBE_LINE,LAYER:SOL,XPOS0:6858,YPOS0:0,XPOS1:6859,YPOS1:0,WIDTH:2540,STYLE:S,-MBE_LINE",
+            "+MBE_LINE,LAYER:SOL,XPOS0:38862,YPOS0:0,XPOS1:43435,YPOS1:0,WIDTH:2540,STYLE:S,-MBE_LINE"}, Lines())
         f.Dispose()
     End Sub
 
@@ -95,7 +95,7 @@ Public Class MainFormTests
         OpenRuns(f)
         Ctl(f, "RevCheck").Checked = True
         Ctl(f, "CopyButton").PerformClick()
-        Assert.Equal({"XPOS0:4572,YPOS0:0,XPOS1:1", "XPOS0:20574,YPOS0:-4572,XPOS1:20575", "XPOS0:-11430,YPOS0:-4572,XPOS1:-18287"},
+        Assert.Equal({"XPOS0:20574,YPOS0:4572,XPOS1:16003", "XPOS0:36576,YPOS0:0,XPOS1:36577", "XPOS0:4572,YPOS0:0,XPOS1:1"},
                      Array.ConvertAll(Lines(), Function(s) s.Substring(20, s.IndexOf(",YPOS1") - 20)))
         f.Dispose()
     End Sub
