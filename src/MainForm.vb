@@ -83,7 +83,7 @@ Public Class MainForm
         Dim L As New System.Collections.Generic.List(Of LineItem)
         Dim LineCount As Integer = 0
         Dim LineMax As Integer = 0
-        Dim ctx As Single = 0
+        Dim luma As Single = 0
         Dim I As LineItem
         For y As Integer = 0 To rec.Height - 1
             Dim LFlag As Boolean = False
@@ -92,13 +92,13 @@ Public Class MainForm
             For x As Integer = 0 To rec.Width - 1
                 ' Standard luma weights turn the pixel to grey; below 128 counts as dark and
                 ' becomes part of a stroke.
-                ctx = 0.299 * bmp.GetPixel(x, y).R + 0.587 * bmp.GetPixel(x, y).G + 0.114 * bmp.GetPixel(x, y).B
+                luma = 0.299 * bmp.GetPixel(x, y).R + 0.587 * bmp.GetPixel(x, y).G + 0.114 * bmp.GetPixel(x, y).B
 
-                If LFlag = False AndAlso ctx < 128 Then
+                If LFlag = False AndAlso luma < 128 Then
                     I.XPOS0 = x : I.YPOS0 = y : LFlag = True
                 End If
 
-                If LFlag = True AndAlso ctx > 127 Then
+                If LFlag = True AndAlso luma > 127 Then
                     ' The run ends on the previous pixel, the last dark one.
                     I.XPOS1 = x - 1 : I.YPOS1 = y : LFlag = False
                     L.Add(I) : LineCount += 1
